@@ -76,7 +76,7 @@ Public Class SFDLT
         h4x.Text = UF.getTranslationApp("20") 'review
 
 
-        PictureBox7.Image = Drawing.Image.FromFile(UF.Path_ProgramFiles_AppOnly + "\" + "pro.png")
+        PictureBox7.Image = Drawing.Image.FromFile(IO.Path.Combine(UF.Path_ProgramFiles_AppOnly, "pro.png"))
     End Sub
 
     Private Sub SFDLT_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

@@ -1,0 +1,96 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The jobs that start the program: each runs TestProgram in a process of its own with a command line.
+''' </summary>
+Public Class ProgramTests
+
+    ''' <summary>
+    ''' Runs TestProgram with args (as the user nobody when asUser is set and this is root) and waits
+    ''' for lines reports; returns them.
+    ''' </summary>
+    Function runProgram(ByVal folder As String, ByVal lines As Integer, ByVal asUser As Boolean, ByVal ParamArray args() As String) As String()
+        Dim outFile As String = IO.Path.Combine(folder, "out.txt")
+        Dim home As String = IO.Path.Combine(folder, "home")
+        IO.Directory.CreateDirectory(home)
+        Dim exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SecureDelete.Tests.exe")
+        Dim arguments As String = """" + exe + """"
+        For Each a As String In args
+            arguments = arguments + " """ + a + """"
+        Next
+
+        Dim info As New ProcessStartInfo("mono", arguments)
+        If asUser And Environment.UserName = "root" Then
+            ' nobody needs the program's folder, the test folder and the display's key
+            Dim copy As String = IO.Path.Combine(folder, "bin")
+            My.Computer.FileSystem.CopyDirectory(AppDomain.CurrentDomain.BaseDirectory, copy)
+            exe = IO.Path.Combine(copy, IO.Path.GetFileName(exe))
+            info.Arguments = arguments.Replace(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SecureDelete.Tests.exe"), exe)
+            Dim xauthority As String = Environment.GetEnvironmentVariable("XAUTHORITY")
+            If xauthority IsNot Nothing Then
+                IO.File.Copy(xauthority, IO.Path.Combine(folder, "xauth"))
+                info.EnvironmentVariables("XAUTHORITY") = IO.Path.Combine(folder, "xauth")
+            End If
+            Shell("chmod -R a+rwX """ + folder + """", AppWinStyle.Hide, True)
+            info.FileName = "runuser"
+            info.Arguments = "-u nobody -- env HOME=""" + home + """ mono " + info.Arguments
+        End If
+        info.UseShellExecute = False
+        info.EnvironmentVariables("HOME") = home
+        info.EnvironmentVariables("SECUREDELETE_TEST_OUT") = outFile
+        Process.Start(info).WaitForExit(60000)
+
+        For wait As Integer = 1 To 120
+            If IO.File.Exists(outFile) AndAlso IO.File.ReadAllLines(outFile).Length >= lines Then Exit For
+            Thread.Sleep(500)
+        Next
+        Return IO.File.ReadAllLines(outFile)
+    End Function
+
+    <Fact>
+    Public Sub CommandLineListsExistingItemsAndRefusesTheRest()
+        Dim folder As String = TestWindow.newFolder()
+        Dim fileA As String = TestWindow.newFile(folder, "a.txt", 10)
+        Dim folderB As String = IO.Path.Combine(folder, "folderB")
+        IO.Directory.CreateDirectory(folderB)
+
+        Dim report() As String = runProgram(folder, 1, False, fileA, folderB, "abc", fileA, IO.Path.Combine(folder, "missing"))
+
+        Assert.Equal("SFDLT|" + fileA + "|" + folderB, report(0))
+    End Sub
+
+    <Fact>
+    Public Sub OfferArgumentOpensTheOfferInsteadOfTheMainWindow()
+        Dim report() As String = runProgram(TestWindow.newFolder(), 1, False, "uf_form_offerpro")
+
+        Assert.Equal("UF_FormOfferPro", report(0))
+    End Sub
+
+    <Fact>
+    Public Sub ProOptionShowsTheNoticeStaysUncheckedAndOpensTheOffer()
+        Dim folder As String = TestWindow.newFolder()
+        Environment.SetEnvironmentVariable("SECUREDELETE_TEST_PRO", "Y")
+        Dim report() As String = runProgram(folder, 2, False)
+        Environment.SetEnvironmentVariable("SECUREDELETE_TEST_PRO", Nothing)
+
+        Assert.Contains("SFDLT|CheckBox4=False|notice shown", report)
+        Assert.Contains("UF_FormOfferPro", report)
+    End Sub
+
+    <Fact>
+    Public Sub PlainUserAddingOutsideTheProfileRestartsWithEveryItem()
+        Dim folder As String = TestWindow.newFolder()
+        Dim fileA As String = TestWindow.newFile(folder, "a.txt", 10)
+        Dim folderB As String = IO.Path.Combine(folder, "folderB")
+        IO.Directory.CreateDirectory(folderB)
+
+        ' the first instance ends without a report; the restarted one lists both from the basket
+        Dim report() As String = runProgram(folder, 1, True, fileA, folderB)
+
+        Assert.Equal({"SFDLT|" + fileA + "|" + folderB}, report)
+        Assert.Contains("SwitchBasket=", IO.File.ReadAllLines(IO.Path.Combine(folder, "home", ".config", "sfdlt2021", "preferences.ini")))
+    End Sub
+
+End Class
