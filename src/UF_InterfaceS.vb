@@ -5,7 +5,6 @@
 Module UF_InterfaceS
 
     Dim stylePanels As New List(Of Panel)
-    Dim panelsPlace As Point
     Dim dragFrom As Point
 
     ''' <summary>
@@ -14,7 +13,7 @@ Module UF_InterfaceS
     ''' </summary>
     Public Sub UF_applySinterface(ByVal form As Form, ByVal switch1 As Boolean, ByVal caption As String, ByVal switch2 As Boolean, ByVal switch3 As Boolean, ByVal switch4 As Boolean, ByVal navigator As Panel, ByVal ParamArray panels() As Panel)
         stylePanels = New List(Of Panel)(panels)
-        panelsPlace = panels(0).Location
+        Dim panelsPlace As Point = panels(0).Location
 
         ' Mono centres a CenterScreen window only after Load, over a remembered place that Load sets;
         ' so the window is centred here and Load may move it.
@@ -47,7 +46,6 @@ Module UF_InterfaceS
     End Sub
 
     Public Sub panelSShow(ByVal panel As Panel, ByVal form As Form, ByVal switch1 As Boolean, ByVal switch2 As Boolean)
-        panel.Location = panelsPlace
         panel.Visible = True
         panel.BringToFront()
     End Sub

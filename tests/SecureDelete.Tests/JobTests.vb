@@ -62,6 +62,7 @@ Public Class JobTests
         form.Button1.PerformClick()
         Assert.True(form.panel3options.Visible)
         Assert.False(form.panel1dropfiles.Visible)
+        Assert.Equal(form.panel1dropfiles.Location, form.panel3options.Location)
 
         form.Button5.PerformClick()
         Assert.True(form.panel1dropfiles.Visible)
