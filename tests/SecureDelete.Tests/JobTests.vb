@@ -57,9 +57,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub NextOpensTheOptionsAndBackTheList()
-        Dim form As SFDLT = TestWindow.showMainWindow()
-        TestWindow.dropFiles(form, TestWindow.newFile(TestWindow.newFolder(), "a.txt", 10))
-        form.Button1.PerformClick()
+        Dim form As SFDLT = TestWindow.showOptionsFor({TestWindow.newFile(TestWindow.newFolder(), "a.txt", 10)})
         Assert.True(form.panel3options.Visible)
         Assert.False(form.panel1dropfiles.Visible)
         Assert.Equal(form.panel1dropfiles.Location, form.panel3options.Location)
@@ -71,9 +69,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub OptionsSavedAtDeletionAreLoadedAtTheNextStart()
-        Dim form As SFDLT = TestWindow.showMainWindow()
-        TestWindow.dropFiles(form, TestWindow.newFile(TestWindow.newFolder(), "a.txt", 10))
-        form.Button1.PerformClick()
+        Dim form As SFDLT = TestWindow.showOptionsFor({TestWindow.newFile(TestWindow.newFolder(), "a.txt", 10)})
         form.CheckBox1.Checked = True
         form.CheckBox7.Checked = True
         form.Button2.PerformClick()
@@ -95,9 +91,7 @@ Public Class JobTests
         IO.Directory.CreateDirectory(subfolder)
         Dim inTree As String = TestWindow.newFile(tree, "b.bin", 3000)
         Dim inSub As String = TestWindow.newFile(subfolder, "c.bin", 50)
-        Dim form As SFDLT = TestWindow.showMainWindow("RenameToRandomNameBeforeDelete=Y", "ChangeFileDatesToPast=Y", "WriteRandomCharactersToRandomPlaces=Y", "EmptyFileContentAfterOverwrite=Y")
-        TestWindow.dropFiles(form, file, tree)
-        form.Button1.PerformClick()
+        Dim form As SFDLT = TestWindow.showOptionsFor({file, tree}, "RenameToRandomNameBeforeDelete=Y", "ChangeFileDatesToPast=Y", "WriteRandomCharactersToRandomPlaces=Y", "EmptyFileContentAfterOverwrite=Y")
         form.Button2.PerformClick()
 
         Assert.False(IO.File.Exists(file))
@@ -114,9 +108,7 @@ Public Class JobTests
     Public Sub CancelNoStopsAndYesGoesOnSpeedy()
         For Each answer As String In {"No", "Yes"}
             Dim file As String = TestWindow.newFile(TestWindow.newFolder(), "a.txt", 1000)
-            Dim form As SFDLT = TestWindow.showMainWindow("WriteRandomCharactersToRandomPlaces=Y")
-            TestWindow.dropFiles(form, file)
-            form.Button1.PerformClick()
+            Dim form As SFDLT = TestWindow.showOptionsFor({file}, "WriteRandomCharactersToRandomPlaces=Y")
             ' Cancel is clicked at the first pause of the deletion, the question answered in its dialog
             Dim cancel As New Timer
             cancel.Interval = 1
@@ -142,16 +134,12 @@ Public Class JobTests
 
     <Fact>
     Public Sub AutoExitClosesAfterAnErrorFreeRunAndExitCloses()
-        Dim form As SFDLT = TestWindow.showMainWindow("AutoExit=Y")
-        TestWindow.dropFiles(form, TestWindow.newFile(TestWindow.newFolder(), "a.txt", 10))
-        form.Button1.PerformClick()
+        Dim form As SFDLT = TestWindow.showOptionsFor({TestWindow.newFile(TestWindow.newFolder(), "a.txt", 10)})
         form.CheckBox6.Checked = True
         form.Button2.PerformClick()
         Assert.True(form.IsDisposed)
 
-        form = TestWindow.showMainWindow()
-        TestWindow.dropFiles(form, TestWindow.newFile(TestWindow.newFolder(), "a.txt", 10))
-        form.Button1.PerformClick()
+        form = TestWindow.showOptionsFor({TestWindow.newFile(TestWindow.newFolder(), "a.txt", 10)})
         form.Button2.PerformClick()
         Assert.True(form.panel5done.Visible)
         form.Button3.PerformClick()
@@ -181,9 +169,7 @@ Public Class JobTests
         Dim tree As String = IO.Path.Combine(folder, "tree")
         IO.Directory.CreateDirectory(IO.Path.Combine(tree, "sub"))
         TestWindow.newFile(IO.Path.Combine(tree, "sub"), "b.bin", 70000)
-        Dim form As SFDLT = TestWindow.showMainWindow()
-        TestWindow.dropFiles(form, file, tree)
-        form.Button1.PerformClick()
+        Dim form As SFDLT = TestWindow.showOptionsFor({file, tree})
         UF.UActivated = True
         form.CheckBox4.Checked = True
         form.NumericUpDown1.Value = 2

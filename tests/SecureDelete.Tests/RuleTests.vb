@@ -72,9 +72,7 @@ Public Class RuleTests
     Public Sub ErrorsAreReportedPerItemAndKeepTheWindowOpen()
         Dim folder As String = TestWindow.newFolder()
         Dim busy As String = TestWindow.newFile(folder, "busy.txt", 10)
-        Dim form As SFDLT = TestWindow.showMainWindow("AutoExit=Y")
-        TestWindow.dropFiles(form, folder)
-        form.Button1.PerformClick()
+        Dim form As SFDLT = TestWindow.showOptionsFor({folder}, "AutoExit=Y")
         Using IO.File.Open(busy, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None)
             form.Button2.PerformClick()
         End Using

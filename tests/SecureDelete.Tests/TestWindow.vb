@@ -40,6 +40,16 @@ Module TestWindow
         Return form
     End Function
 
+    ''' <summary>
+    ''' The main window with items dropped on it, moved on to the options by Next.
+    ''' </summary>
+    Function showOptionsFor(ByVal items() As String, ByVal ParamArray settings() As String) As SFDLT
+        Dim form As SFDLT = showMainWindow(settings)
+        dropFiles(form, items)
+        form.Button1.PerformClick()
+        Return form
+    End Function
+
     Function itemsOf(ByVal form As SFDLT) As String()
         Return form.CheckedListBox1.CheckedItems.Cast(Of Object).Select(Function(itm) itm.ToString).ToArray
     End Function
