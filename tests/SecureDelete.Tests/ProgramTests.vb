@@ -15,19 +15,12 @@ Public Class ProgramTests
         Dim outFile As String = IO.Path.Combine(folder, "out.txt")
         Dim home As String = IO.Path.Combine(folder, "home")
         IO.Directory.CreateDirectory(home)
-        Dim exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SecureDelete.Tests.exe")
-        Dim arguments As String = """" + exe + """"
-        For Each a As String In args
-            arguments = arguments + " """ + a + """"
-        Next
-
-        Dim info As New ProcessStartInfo("mono", arguments)
+        Dim program As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim info As New ProcessStartInfo("mono", "")
         If asUser And Environment.UserName = "root" Then
             ' nobody needs the program's folder, the test folder and the display's key
-            Dim copy As String = IO.Path.Combine(folder, "bin")
-            My.Computer.FileSystem.CopyDirectory(AppDomain.CurrentDomain.BaseDirectory, copy)
-            exe = IO.Path.Combine(copy, IO.Path.GetFileName(exe))
-            info.Arguments = arguments.Replace(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SecureDelete.Tests.exe"), exe)
+            program = IO.Path.Combine(folder, "bin")
+            My.Computer.FileSystem.CopyDirectory(AppDomain.CurrentDomain.BaseDirectory, program)
             Dim xauthority As String = Environment.GetEnvironmentVariable("XAUTHORITY")
             If xauthority IsNot Nothing Then
                 IO.File.Copy(xauthority, IO.Path.Combine(folder, "xauth"))
@@ -35,8 +28,12 @@ Public Class ProgramTests
             End If
             Shell("chmod -R a+rwX """ + folder + """", AppWinStyle.Hide, True)
             info.FileName = "runuser"
-            info.Arguments = "-u nobody -- env HOME=""" + home + """ mono " + info.Arguments
+            info.Arguments = "-u nobody -- env HOME=""" + home + """ mono "
         End If
+        info.Arguments += """" + IO.Path.Combine(program, "SecureDelete.Tests.exe") + """"
+        For Each a As String In args
+            info.Arguments += " """ + a + """"
+        Next
         info.UseShellExecute = False
         info.EnvironmentVariables("HOME") = home
         info.EnvironmentVariables("SECUREDELETE_TEST_OUT") = outFile
