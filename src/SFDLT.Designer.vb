@@ -98,7 +98,7 @@ Partial Class SFDLT
         Me.LinkLabel3.TabIndex = 39
         Me.LinkLabel3.TabStop = True
         Me.LinkLabel3.Text = "some items were not added to the list, click here to learn why"
-        Me.LinkLabel3.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.LinkLabel3.TextAlign = System.Drawing.ContentAlignment.TopLeft
         '
         'h1x
         '
@@ -388,7 +388,7 @@ Partial Class SFDLT
         Me.LinkLabel4.TabIndex = 42
         Me.LinkLabel4.TabStop = True
         Me.LinkLabel4.Text = "Cancel"
-        Me.LinkLabel4.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me.LinkLabel4.TextAlign = System.Drawing.ContentAlignment.TopLeft
         '
         'ProgressBar1
         '

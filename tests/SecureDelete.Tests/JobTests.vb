@@ -115,7 +115,7 @@ Public Class JobTests
             AddHandler cancel.Tick, Sub()
                                         cancel.Stop()
                                         TestWindow.whenDialogOpens(Sub(dialog) TestWindow.findControl(Of Button)(dialog, answer).PerformClick())
-                                        TestWindow.invoke(form.LinkLabel4, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(form.LinkLabel4.Links(0)))
+                                        TestWindow.clickLink(form.LinkLabel4)
                                     End Sub
             cancel.Start()
             Threading.Thread.Sleep(50)

@@ -70,6 +70,20 @@ Module TestWindow
         Return method.Invoke(target, args)
     End Function
 
+    ''' <summary>
+    ''' A press and release of the left button on the middle of a link's text, where its TextAlign puts
+    ''' it, through the LinkLabel's own mouse handling.
+    ''' </summary>
+    Sub clickLink(ByVal link As LinkLabel)
+        Dim textWidth As Integer = TextRenderer.MeasureText(link.Text, link.Font).Width
+        Dim x As Integer = textWidth \ 2
+        If link.TextAlign.ToString.EndsWith("Center") Then x = link.Width \ 2
+        If link.TextAlign.ToString.EndsWith("Right") Then x = link.Width - textWidth \ 2
+        Dim press As New MouseEventArgs(MouseButtons.Left, 1, x, link.Height \ 2, 0)
+        invoke(link, "OnMouseDown", press)
+        invoke(link, "OnMouseUp", press)
+    End Sub
+
     Function field(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target)
     End Function
