@@ -18,9 +18,8 @@ Public Class ProgramTests
         Dim program As String = AppDomain.CurrentDomain.BaseDirectory
         Dim info As New ProcessStartInfo("mono", "")
         If asUser And Environment.UserName = "root" Then
-            ' nobody needs the program's folder, the test folder, the display's key and a working folder
+            ' nobody needs the program's folder, the test folder and the display's key
             program = IO.Path.Combine(folder, "bin")
-            info.WorkingDirectory = folder
             My.Computer.FileSystem.CopyDirectory(AppDomain.CurrentDomain.BaseDirectory, program)
             Dim xauthority As String = Environment.GetEnvironmentVariable("XAUTHORITY")
             If xauthority IsNot Nothing Then
