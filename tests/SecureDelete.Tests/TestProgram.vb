@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Started by the tests as a process of its own, so that the command line is the test's: runs the
 ''' program's own start (My.Application) and, once the window is up, appends its type and listed
-''' items to the file named by SECUREDELETE_TEST_OUT, then closes it. With SECUREDELETE_TEST_PRO
+''' items to the file named by SECUREDELETE_TEST_OUT once it has closed it. With SECUREDELETE_TEST_PRO
 ''' set it first ticks the PRO option and closes the notice that this shows.
 ''' </summary>
 Module TestProgram
@@ -30,8 +30,9 @@ Module TestProgram
                 report = report + "|CheckBox4=" + CStr(DirectCast(form, SFDLT).CheckBox4.Checked) + "|" + notice
             End If
         End If
-        IO.File.AppendAllText(Environment.GetEnvironmentVariable("SECUREDELETE_TEST_OUT"), report + vbNewLine)
+        ' closed first, so that what the window saves on closing is written when the report is
         form.Close()
+        IO.File.AppendAllText(Environment.GetEnvironmentVariable("SECUREDELETE_TEST_OUT"), report + vbNewLine)
     End Sub
 
 End Module
