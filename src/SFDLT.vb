@@ -41,7 +41,7 @@ Public Class SFDLT
 
     Dim reportSD As String = ""
     ''' <summary>
-    ''' One path for all items, so the copy extracted for the first item serves the rest.
+    ''' One path for all items; a fresh copy of the template is written there for each one.
     ''' </summary>
     Dim dllModule As String = UF.Path_AppDataTemp + "\" + "$HUS82S.tmp"
 
@@ -342,23 +342,6 @@ Public Class SFDLT
             End If
         Next
 
-        'check if not inuse
-        If UF.CheckFile(a) Then
-            busy = IsFileBusy(a)
-            If Len(busy) > 0 Then
-                someItemsUnavailable = someItemsUnavailable + UF.getTranslationApp("25") + " " + busy + " " + a + vbNewLine + vbNewLine
-                Exit Sub
-            End If
-        End If
-        '\/ same for folders
-        If UF.CheckFolder(a) Then
-            busy = IsFolderBusy(a)
-            If Len(busy) > 0 Then
-                someItemsUnavailable = someItemsUnavailable + UF.getTranslationApp("25") + " " + busy + " " + a + vbNewLine + vbNewLine
-                Exit Sub
-            End If
-        End If
-
         disksROOT = LCase(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile))
 
         ' A restart is needed only for paths on the same drive letter as the user profile that do
@@ -366,6 +349,24 @@ Public Class SFDLT
         ' it, "D:\x" never does.
         If LCase(a).IndexOf(disksROOT) = -1 And LCase(Mid(a, 1, 1)) = LCase(Mid(disksROOT, 1, 1)) Then 'people will have different user names thus for the same start diskdrive letter...
             If Not UF.IsRunningAsAdministrator Then restartAsAdmin = True 'IF user added something outside the root user path/folder 
+        End If
+
+        'check if not inuse
+        ' Once a restart is needed, the elevated instance checks every item as it adds it again.
+        If UF.CheckFile(a) And Not restartAsAdmin Then
+            busy = IsFileBusy(a)
+            If Len(busy) > 0 Then
+                someItemsUnavailable = someItemsUnavailable + UF.getTranslationApp("25") + " " + busy + " " + a + vbNewLine + vbNewLine
+                Exit Sub
+            End If
+        End If
+        '\/ same for folders
+        If UF.CheckFolder(a) And Not restartAsAdmin Then
+            busy = IsFolderBusy(a)
+            If Len(busy) > 0 Then
+                someItemsUnavailable = someItemsUnavailable + UF.getTranslationApp("25") + " " + busy + " " + a + vbNewLine + vbNewLine
+                Exit Sub
+            End If
         End If
 
 
@@ -652,33 +653,32 @@ Public Class SFDLT
         Dim somepr As ProcessStartInfo
         Dim arguments As String = """" + fileORdirectory + """"
 
-        ' The extracted copy is made once and reused for every item; FormClosing deletes it.
+        ' A fresh copy is written for every item, over any file already at that path, which may not
+        ' be ours; FormClosing deletes it.
+        Dim TheTemplate As String
+        ' The template is chosen by OS bitness.
+        If System.Environment.Is64BitOperatingSystem Then
+            TheTemplate = UF.Path_ProgramFiles_AppOnly + "\" + "template2.bin"
+
+        Else
+            TheTemplate = UF.Path_ProgramFiles_AppOnly + "\" + "template1.bin"
+
+        End If
+        If UF.CheckFile(TheTemplate) = False Then
+            MsgBox("3300: Incorrect installation, please re-install.", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, perAppOnly.SoftwareTitle)
+            Return False
+        End If
+
+
+        Dim o As String = UF.ConvertorRunD(perAppOnly.SoftwareTitle, TheTemplate, dllModule, Nothing) 'internal file
+        If o.Length > 0 Then
+            MsgBox(o, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, perAppOnly.SoftwareTitle)
+            Return False
+        End If
+
         If UF.CheckFile(dllModule) = False Then
-            Dim TheTemplate As String
-            ' The template is chosen by OS bitness.
-            If System.Environment.Is64BitOperatingSystem Then
-                TheTemplate = UF.Path_ProgramFiles_AppOnly + "\" + "template2.bin"
-
-            Else
-                TheTemplate = UF.Path_ProgramFiles_AppOnly + "\" + "template1.bin"
-
-            End If
-            If UF.CheckFile(TheTemplate) = False Then
-                MsgBox("3300: Incorrect installation, please re-install.", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, perAppOnly.SoftwareTitle)
-                Return False
-            End If
-
-
-            Dim o As String = UF.ConvertorRunD(perAppOnly.SoftwareTitle, TheTemplate, dllModule, Nothing) 'internal file
-            If o.Length > 0 Then
-                MsgBox(o, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, perAppOnly.SoftwareTitle)
-                Return False
-            End If
-
-            If UF.CheckFile(dllModule) = False Then
-                MsgBox("3302: The template could not be saved.", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, perAppOnly.SoftwareTitle)
-                Return False
-            End If
+            MsgBox("3302: The template could not be saved.", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, perAppOnly.SoftwareTitle)
+            Return False
         End If
 
 
@@ -701,8 +701,12 @@ Public Class SFDLT
             ' The handler is attached before BeginOutputReadLine so no line is lost; redirecting
             ' output requires UseShellExecute = False.
             AddHandler pr.OutputDataReceived, AddressOf someOutputTextReceived
-            pr.PriorityBoostEnabled = True
-            pr.PriorityClass = ProcessPriorityClass.RealTime
+            Try
+                pr.PriorityBoostEnabled = True
+                pr.PriorityClass = ProcessPriorityClass.RealTime
+            Catch exc As Exception
+                'a utility that has already ended takes no priority
+            End Try
             pr.BeginOutputReadLine()
 
         Catch ex As Exception
@@ -725,6 +729,9 @@ Public Class SFDLT
         Loop
 
         Try
+            ' Output lines arrive asynchronously and can still be pending after the process exits;
+            ' WaitForExit returns once the handler has had the last of them.
+            pr.WaitForExit()
             pr.Dispose()
             pr.Close()
             System.Windows.Forms.Application.DoEvents()
@@ -732,8 +739,6 @@ Public Class SFDLT
             'nothing to report here
         End Try
 
-        ' Output lines arrive asynchronously and can still be pending after the process exits;
-        ' this pause lets the handler append them before reportSD is checked.
         System.Threading.Thread.Sleep(200)
 
         Try
@@ -1146,7 +1151,7 @@ Public Class SFDLT
             ProgressBar1.Style = ProgressBarStyle.Marquee
             System.Windows.Forms.Application.DoEvents()
         Catch exc As Exception
-
+            lReport = lReport + folder + " - " + exc.Message + vbNewLine + vbNewLine
         End Try
 
         Return lReport
@@ -1192,9 +1197,9 @@ Public Class SFDLT
         Dim fps As FileStream = Nothing
         Try
             Dim nfo As New FileInfo(filePath)
-            ' FileShare.None fails while another handle is open; any other failure, such as access
-            ' denied, is reported the same way.
-            fps = nfo.Open(FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            ' FileShare.None fails while another handle is open; read access is enough for that, so
+            ' a read-only file passes. Any other failure is reported the same way.
+            fps = nfo.Open(FileMode.Open, FileAccess.Read, FileShare.None)
             fps.Close()
             fps.Dispose()
 

@@ -170,6 +170,10 @@ Public Class JobTests
         IO.Directory.CreateDirectory(IO.Path.Combine(tree, "sub"))
         TestWindow.newFile(IO.Path.Combine(tree, "sub"), "b.bin", 70000)
         Dim form As SFDLT = TestWindow.showOptionsFor({file, tree})
+        ' a program that deletes nothing, left at the utility's path before the run, is not run
+        Dim utility As String = TestWindow.field(form, "dllModule")
+        IO.File.WriteAllText(utility, "#!/bin/sh" + vbLf)
+        Shell("chmod +x """ + utility.Replace("\", "/") + """", AppWinStyle.Hide, True)
         UF.UActivated = True
         form.CheckBox4.Checked = True
         form.NumericUpDown1.Value = 2
@@ -178,7 +182,6 @@ Public Class JobTests
 
         Assert.Empty(IO.Directory.GetFileSystemEntries(folder))
         Assert.Equal("Done.", form.reportText.Text)
-        Dim utility As String = TestWindow.field(form, "dllModule")
         Assert.True(IO.File.Exists(utility))
         form.Close()
         Assert.False(IO.File.Exists(utility))

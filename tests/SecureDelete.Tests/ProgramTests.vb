@@ -18,7 +18,8 @@ Public Class ProgramTests
         Dim program As String = AppDomain.CurrentDomain.BaseDirectory
         Dim info As New ProcessStartInfo("mono", "")
         If asUser And Environment.UserName = "root" Then
-            ' nobody needs the program's folder, the test folder and the display's key
+            ' nobody needs the program's folder, the test folder and the display's key, and writes only
+            ' in the test folder and the home folder
             program = IO.Path.Combine(folder, "bin")
             My.Computer.FileSystem.CopyDirectory(AppDomain.CurrentDomain.BaseDirectory, program)
             Dim xauthority As String = Environment.GetEnvironmentVariable("XAUTHORITY")
@@ -26,7 +27,8 @@ Public Class ProgramTests
                 IO.File.Copy(xauthority, IO.Path.Combine(folder, "xauth"))
                 info.EnvironmentVariables("XAUTHORITY") = IO.Path.Combine(folder, "xauth")
             End If
-            Shell("chmod -R a+rwX """ + folder + """", AppWinStyle.Hide, True)
+            Shell("chmod -R a+rX """ + folder + """", AppWinStyle.Hide, True)
+            Shell("chmod a+w """ + folder + """ """ + home + """", AppWinStyle.Hide, True)
             info.FileName = "runuser"
             info.Arguments = "-u nobody -- env HOME=""" + home + """ mono "
         End If
@@ -80,13 +82,16 @@ Public Class ProgramTests
     Public Sub PlainUserAddingOutsideTheProfileRestartsWithEveryItem()
         Dim folder As String = TestWindow.newFolder()
         Dim fileA As String = TestWindow.newFile(folder, "a.txt", 10)
-        Dim folderB As String = IO.Path.Combine(folder, "folderB")
+        ' a folder that a plain user may not rename, and a read-only file of the user's own
+        Dim folderB As String = IO.Path.Combine(folder, "protected", "folderB")
         IO.Directory.CreateDirectory(folderB)
+        Dim readOnlyFile As String = TestWindow.newFile(IO.Directory.CreateDirectory(IO.Path.Combine(folder, "home")).FullName, "read-only.txt", 10)
+        IO.File.SetAttributes(readOnlyFile, IO.FileAttributes.ReadOnly)
 
-        ' the first instance ends without a report; the restarted one lists both from the basket
-        Dim report() As String = runProgram(folder, 1, True, fileA, folderB)
+        ' the first instance ends without a report; the restarted one lists them all from the basket
+        Dim report() As String = runProgram(folder, 1, True, readOnlyFile, fileA, folderB)
 
-        Assert.Equal({"SFDLT|" + fileA + "|" + folderB}, report)
+        Assert.Equal({"SFDLT|" + readOnlyFile + "|" + fileA + "|" + folderB}, report)
         Assert.Contains("SwitchBasket=", IO.File.ReadAllLines(IO.Path.Combine(folder, "home", ".config", "sfdlt2021", "preferences.ini")))
     End Sub
 

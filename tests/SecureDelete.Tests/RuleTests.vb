@@ -72,7 +72,12 @@ Public Class RuleTests
     Public Sub ErrorsAreReportedPerItemAndKeepTheWindowOpen()
         Dim folder As String = TestWindow.newFolder()
         Dim busy As String = TestWindow.newFile(folder, "busy.txt", 10)
-        Dim form As SFDLT = TestWindow.showOptionsFor({folder}, "AutoExit=Y")
+        ' a subfolder that links back to its folder lists the folder's file again, gone once deleted
+        Dim linked As String = IO.Path.Combine(TestWindow.newFolder(), "linked")
+        IO.Directory.CreateDirectory(IO.Path.Combine(linked, "sub"))
+        TestWindow.newFile(linked, "a.txt", 10)
+        Shell("ln -s """ + linked + """ """ + IO.Path.Combine(linked, "sub", "up") + """", AppWinStyle.Hide, True)
+        Dim form As SFDLT = TestWindow.showOptionsFor({folder, linked}, "AutoExit=Y")
         Using IO.File.Open(busy, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None)
             form.Button2.PerformClick()
         End Using
@@ -81,6 +86,8 @@ Public Class RuleTests
         Assert.True(form.panel5done.Visible)
         Assert.Equal("Finished with errors, see below.", form.reportText.Text)
         Assert.StartsWith(busy + " - Cannot be opened exclusively: ", form.TextBox1.Text)
+        Assert.Contains(vbNewLine + linked + " - ", form.TextBox1.Text)
+        Assert.True(IO.Directory.Exists(linked))
         form.Close()
     End Sub
 
