@@ -20,13 +20,18 @@ Public Class JobTests
 
     <Fact>
     Public Sub AddFileListsTheChosenFile()
-        Dim file As String = TestWindow.newFile(TestWindow.newFolder(), "chosen.txt", 10)
+        Dim folder As String = TestWindow.newFolder()
+        Dim file As String = TestWindow.newFile(folder, "chosen.txt", 10)
+        ' the dialog opens on the desktop, here the file's folder: on a folder with images, Mono's
+        ' dialog makes their previews on a thread that can deadlock with its Open button
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", folder)
         Dim form As SFDLT = TestWindow.showMainWindow()
         TestWindow.whenDialogOpens(Sub(dialog)
                                        TestWindow.findControl(Of ComboBox)(dialog, "").Text = file
                                        TestWindow.findControl(Of Button)(dialog, "Open").PerformClick()
                                    End Sub)
         form.Button6.PerformClick()
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
 
         Assert.Equal({file}, TestWindow.itemsOf(form))
         form.Close()
