@@ -81,10 +81,8 @@ Public Class SFDLT
 
     Private Sub SFDLT_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         'remember where window was located when closing and \/ respect it on next launch
-        Dim xLocN As Integer = Me.Location.X
-        Dim yLocN As Integer = Me.Location.Y
-        UF.prefsSave("Settings", "X", xLocN.ToString)
-        UF.prefsSave("Settings", "Y", yLocN.ToString)
+        UF.prefsSave("Settings", "X", Me.Location.X.ToString)
+        UF.prefsSave("Settings", "Y", Me.Location.Y.ToString)
 
         Try
             ' The utility is killed before its file is deleted below, since an executable that is
@@ -488,7 +486,7 @@ Public Class SFDLT
         ' The End that follows stops the process at once without raising FormClosing, so the
         ' window position is not saved here; the elevated instance picks up the items from the
         ' "SwitchBasket" preference in Launcher_Load.
-        Dim x As Boolean = UF.runAsAdministratorOrNot(Application.ExecutablePath, "")
+        UF.runAsAdministratorOrNot(Application.ExecutablePath, "")
         End
     End Sub
 
@@ -565,8 +563,7 @@ Public Class SFDLT
             ' CheckBox4 picks exactly one path per item: the bundled utility for files and folders
             ' alike, or the in-process steps below.
             If CheckBox4.Checked Then
-                Dim result As Boolean = PROdeletion(itm)
-                If Not result Then
+                If Not PROdeletion(itm) Then
                     ErrReport = ErrReport + itm + " - Failed to securely delete" + vbNewLine + vbNewLine
                 End If
             End If
@@ -951,7 +948,6 @@ Public Class SFDLT
             If fSize = 0 Then Return ""
 
             Dim fStream As FileStream = New FileStream(filePath, FileMode.Open)
-            Dim nativelowLevelFileHandle As Long = fStream.SafeFileHandle.DangerousGetHandle
             Dim bytesWritten As Long = 0
 
             ' With progressXX "5" the step is fSize / (fSize / 100 * 5), which is 20 for any size:
