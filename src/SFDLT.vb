@@ -940,7 +940,7 @@ Public Class SFDLT
     End Function
 
     Function randomWriteToFile(ByVal filePath As String) As String
-        Dim progressXX As String = "5" 'percents of total 
+        Dim progressXX As Integer = 5 'percents of total
 
         Dim fSize As Long
         Try
@@ -950,7 +950,7 @@ Public Class SFDLT
             Dim fStream As FileStream = New FileStream(filePath, FileMode.Open)
             Dim bytesWritten As Long = 0
 
-            ' With progressXX "5" the step is fSize / (fSize / 100 * 5), which is 20 for any size:
+            ' With progressXX at 5 the step is fSize / (fSize / 100 * 5), which is 20 for any size:
             ' a 1000-byte file gives 1000 / 50 = 20, so one byte in every 20 (about 5%) is
             ' replaced.
             Dim DataSizeXXpercent As Integer = Int(fSize / (fSize / 100 * progressXX))
@@ -995,16 +995,14 @@ Public Class SFDLT
     End Function
 
     Function overwriteFile(ByVal filePath As String) As String
-        Dim overWriteXTimesTOTAL As String = "3"
+        Dim overWriteXTimesTOTAL As Integer = 3
 
-        Dim progressOfY As String = "5" 'how many percents out of 100% should complete RND byte pattern of 8bits by 8bits... e.g. 5/100 --- 
-        Dim writeBatchy As Long = Int(progressOfY)
-        Dim writeThroughThisSizeToFillIt As Integer = Int(overWriteXTimesTOTAL)
+        Dim writeBatchy As Long = 5
 
         Try
             ' The pass count is fixed at 3 by overWriteXTimesTOTAL; NumericUpDown1 is not used
             ' here.
-            For pass As Integer = 1 To writeThroughThisSizeToFillIt
+            For pass As Integer = 1 To overWriteXTimesTOTAL
                 ' Length is read again on every pass, so each pass covers the length the previous
                 ' pass left behind.
                 Dim fsize As Long = My.Computer.FileSystem.GetFileInfo(filePath).Length
@@ -1029,7 +1027,7 @@ Public Class SFDLT
                         XTimesCountL = 0
                         FlushFileBuffers(handle) 'force winsys to physically write data to disk at this point
 
-                        Label10.Text = UF.getTranslationApp("38") + " " + CStr(Int(i / (fsizeTimesY / 100))) + "%, pass " + CStr(pass) + "/" + CStr(writeThroughThisSizeToFillIt) 'overwriting
+                        Label10.Text = UF.getTranslationApp("38") + " " + CStr(Int(i / (fsizeTimesY / 100))) + "%, pass " + CStr(pass) + "/" + CStr(overWriteXTimesTOTAL) 'overwriting
                         System.Windows.Forms.Application.DoEvents()
                     End If
 
