@@ -332,9 +332,9 @@ Public Class SFDLT
             Exit Sub
         End If
 
-        For Each ixit As Object In CheckedListBox1.Items 'check for duplicates
+        For Each itm As Object In CheckedListBox1.Items 'check for duplicates
             ' The duplicate check is an exact, case-sensitive string match.
-            If ixit.ToString = a Then
+            If itm.ToString = a Then
                 someItemsUnavailable = someItemsUnavailable + UF.getTranslationApp("24") + " " + a + vbNewLine + vbNewLine
                 Exit Sub
             End If
@@ -445,8 +445,8 @@ Public Class SFDLT
 
         Dim files() As String = e.Data.GetData(DataFormats.FileDrop)
 
-        For Each paf As String In files
-            addItem4Cleaning_checkAdminPrivs(paf)
+        For Each file As String In files
+            addItem4Cleaning_checkAdminPrivs(file)
         Next
 
         someItemsWereNotAddedNotice()
@@ -866,9 +866,9 @@ Public Class SFDLT
         ' and overwriting but not emptying, renaming or redating.
         If UF.prefsGet_String("Settings", "WriteRandomCharactersToRandomPlaces", "").Length > 0 And fsize > 0 Then
             If flagOfSpeedyDeletion = False Then
-                Dim BUG1 As String = randomWriteToFile(x)
-                If Len(BUG1) > 0 Then
-                    Return x + " - " + BUG1 + vbNewLine + vbNewLine
+                Dim writeError As String = randomWriteToFile(x)
+                If Len(writeError) > 0 Then
+                    Return x + " - " + writeError + vbNewLine + vbNewLine
                 End If
                 If flagOfInterruption Then Return ""
             End If
@@ -876,9 +876,9 @@ Public Class SFDLT
 
         If UF.prefsGet_String("Settings", "OverwriteContent", "").Length > 0 And fsize > 0 Then
             If flagOfSpeedyDeletion = False Then
-                Dim BUG1 As String = overwriteFile(x)
-                If Len(BUG1) > 0 Then
-                    Return x + " - " + BUG1 + vbNewLine + vbNewLine
+                Dim writeError As String = overwriteFile(x)
+                If Len(writeError) > 0 Then
+                    Return x + " - " + writeError + vbNewLine + vbNewLine
                 End If
                 If flagOfInterruption Then Return ""
             End If
