@@ -3,7 +3,7 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' The jobs that start the program: each runs TestProgram in a process of its own with a command line.
+''' Starts of the program: each runs TestProgram in a process of its own with a command line.
 ''' </summary>
 Public Class ProgramTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The rules the jobs rest on: what is refused, the preferences, the numbers shown, the deletion
+''' The rules that the main window rests on: what is refused, the preferences, the numbers shown, the deletion
 ''' steps and the error report.
 ''' </summary>
 Public Class RuleTests

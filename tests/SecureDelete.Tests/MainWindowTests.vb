@@ -1,7 +1,7 @@
 ''' <summary>
-''' One test a job of the main window, driven through its own buttons and handlers.
+''' What a user does in the main window, driven through its own buttons and handlers.
 ''' </summary>
-Public Class JobTests
+Public Class MainWindowTests
 
     <Fact>
     Public Sub StartShowsTheFirstPanelTranslatedWithSettingsAndPosition()
